@@ -6,6 +6,9 @@ Partial Public NotInheritable Class MainForm
     ''' field moves its handlers to that instance.
     ''' </summary>
     Friend WithEvents statusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents statusLabelMain As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tabControlMain As System.Windows.Forms.TabControl
+    Friend WithEvents openFileDialog As System.Windows.Forms.OpenFileDialog
     Friend WithEvents layoutPanelMain As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents layoutPanelSecond As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents buttonFirst As System.Windows.Forms.Button
@@ -85,6 +88,22 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents textBoxTwo As System.Windows.Forms.TextBox
     Friend WithEvents checkBoxThree As System.Windows.Forms.CheckBox
     Friend WithEvents checkBoxFour As System.Windows.Forms.CheckBox
+
+    Public Sub New()
+        InitializeComponent()
+        AppLog.Target = richTextBoxLog
+        ProgressReporter.StatusLabel = statusLabelMain
+        ProgressReporter.ProgressBar = progressBarMain
+        FileImporter.Target = listViewItems
+    End Sub
+
+    Private Sub ResetView()
+        listViewItems.Items.Clear()
+    End Sub
+
+    Private Sub SelectTab(ByVal page As System.Windows.Forms.TabPage)
+        tabControlMain.SelectedTab = page
+    End Sub
 
     Private Sub buttonOpenFile_Click(sender As Object, e As EventArgs) Handles buttonOpenFile.Click
         ' Only an OK result continues. Cancelling leaves the log, progress and current view

@@ -17,4 +17,99 @@ Partial Public NotInheritable Class MainForm
         End Try
     End Sub
 
+    'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.statusStrip = New System.Windows.Forms.StatusStrip()
+        Me.statusLabelMain = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.tabControlMain = New System.Windows.Forms.TabControl()
+        Me.tabPageOne = New System.Windows.Forms.TabPage()
+        Me.buttonOpenFile = New System.Windows.Forms.Button()
+        Me.progressBarMain = New System.Windows.Forms.ProgressBar()
+        Me.richTextBoxLog = New System.Windows.Forms.RichTextBox()
+        Me.tabPageSix = New System.Windows.Forms.TabPage()
+        Me.checkBoxTwo = New System.Windows.Forms.CheckBox()
+        Me.domainUpDownOne = New System.Windows.Forms.DomainUpDown()
+        Me.domainUpDownThree = New System.Windows.Forms.DomainUpDown()
+        Me.trackBarMain = New System.Windows.Forms.TrackBar()
+        Me.labelSix = New System.Windows.Forms.Label()
+        Me.tabPageSeven = New System.Windows.Forms.TabPage()
+        Me.listViewItems = New System.Windows.Forms.ListView()
+        Me.tabPageEight = New System.Windows.Forms.TabPage()
+        Me.textBoxOne = New System.Windows.Forms.TextBox()
+        Me.buttonBrowseFolder = New System.Windows.Forms.Button()
+        Me.openFileDialog = New System.Windows.Forms.OpenFileDialog()
+        Me.SuspendLayout()
+        '
+        'statusStrip
+        '
+        Me.statusStrip.Items.Add(Me.statusLabelMain)
+        '
+        'tabControlMain
+        '
+        Me.tabControlMain.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabControlMain.Controls.Add(Me.tabPageOne)
+        Me.tabControlMain.Controls.Add(Me.tabPageSix)
+        Me.tabControlMain.Controls.Add(Me.tabPageSeven)
+        Me.tabControlMain.Controls.Add(Me.tabPageEight)
+        '
+        'tabPageOne
+        '
+        Me.tabPageOne.Text = "Log"
+        Me.tabPageOne.Controls.Add(Me.richTextBoxLog)
+        Me.tabPageOne.Controls.Add(Me.progressBarMain)
+        Me.tabPageOne.Controls.Add(Me.buttonOpenFile)
+        Me.buttonOpenFile.Dock = System.Windows.Forms.DockStyle.Top
+        Me.buttonOpenFile.Text = "Open file..."
+        Me.progressBarMain.Dock = System.Windows.Forms.DockStyle.Top
+        Me.richTextBoxLog.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'tabPageSix
+        '
+        Me.tabPageSix.Text = "Options"
+        Me.tabPageSix.Controls.Add(Me.labelSix)
+        Me.tabPageSix.Controls.Add(Me.trackBarMain)
+        Me.tabPageSix.Controls.Add(Me.domainUpDownThree)
+        Me.tabPageSix.Controls.Add(Me.domainUpDownOne)
+        Me.tabPageSix.Controls.Add(Me.checkBoxTwo)
+        Me.checkBoxTwo.Dock = System.Windows.Forms.DockStyle.Top
+        Me.checkBoxTwo.Text = "Option"
+        Me.domainUpDownOne.Dock = System.Windows.Forms.DockStyle.Top
+        Me.domainUpDownOne.ReadOnly = True
+        Me.domainUpDownOne.Items.AddRange(New Object() {"3", "2", "1", "0"})
+        Me.domainUpDownOne.SelectedIndex = 3
+        Me.domainUpDownThree.Dock = System.Windows.Forms.DockStyle.Top
+        Me.domainUpDownThree.ReadOnly = True
+        Me.domainUpDownThree.Items.AddRange(New Object() {"2", "1", "0", "-1", "-2"})
+        Me.domainUpDownThree.SelectedIndex = 2
+        Me.trackBarMain.Dock = System.Windows.Forms.DockStyle.Top
+        Me.labelSix.Dock = System.Windows.Forms.DockStyle.Top
+        Me.labelSix.Text = "Level"
+        '
+        'tabPageSeven
+        '
+        Me.tabPageSeven.Text = "Items"
+        Me.tabPageSeven.Controls.Add(Me.listViewItems)
+        Me.listViewItems.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.listViewItems.View = System.Windows.Forms.View.List
+        '
+        'tabPageEight
+        '
+        Me.tabPageEight.Text = "Folder"
+        Me.tabPageEight.Controls.Add(Me.buttonBrowseFolder)
+        Me.tabPageEight.Controls.Add(Me.textBoxOne)
+        Me.textBoxOne.Dock = System.Windows.Forms.DockStyle.Top
+        Me.buttonBrowseFolder.Dock = System.Windows.Forms.DockStyle.Top
+        Me.buttonBrowseFolder.Text = "Browse..."
+        '
+        'MainForm
+        '
+        Me.ClientSize = New System.Drawing.Size(480, 360)
+        Me.Controls.Add(Me.tabControlMain)
+        Me.Controls.Add(Me.statusStrip)
+        Me.Text = "MainForm"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+
 End Class

@@ -1,0 +1,9 @@
+Friend Module LevelControl
+
+    Friend Level As Integer
+
+    Friend Sub SetLevel(ByVal value As Integer)
+        Level = value
+    End Sub
+
+End Module
