@@ -45,8 +45,9 @@ Partial Friend NotInheritable Class DictionaryChain(Of TKey, TValue)
 			If _index = (_dictionaries.Count - 1) Then Return False
 			_index += 1
 			_inner = _dictionaries.Item(_index).GetEnumerator
-			_inner.MoveNext()
-			Return True
+			If _inner.MoveNext() Then Return True
+			' An empty dictionary is skipped by moving on to the next one.
+			Return MoveNext()
 		End Function
 
 		Friend Sub Reset() Implements IEnumerator.Reset
