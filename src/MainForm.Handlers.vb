@@ -16,7 +16,7 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents buttonThird As System.Windows.Forms.Button
     Friend WithEvents buttonFourth As System.Windows.Forms.Button
     Friend WithEvents splitContainerMain As System.Windows.Forms.SplitContainer
-    Friend WithEvents tabPageOne As System.Windows.Forms.TabPage
+    Friend WithEvents tabPageLog As System.Windows.Forms.TabPage
     Friend WithEvents tabPageTwo As System.Windows.Forms.TabPage
     Friend WithEvents tabPageThree As System.Windows.Forms.TabPage
     Friend WithEvents tabPageFour As System.Windows.Forms.TabPage
@@ -43,7 +43,7 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents layoutPanelEight As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents groupBoxFive As System.Windows.Forms.GroupBox
     Friend WithEvents progressBarMain As System.Windows.Forms.ProgressBar
-    Friend WithEvents tabPageSix As System.Windows.Forms.TabPage
+    Friend WithEvents tabPageOptions As System.Windows.Forms.TabPage
     Friend WithEvents layoutPanelNine As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents groupBoxSix As System.Windows.Forms.GroupBox
     Friend WithEvents layoutPanelTen As System.Windows.Forms.TableLayoutPanel
@@ -58,25 +58,25 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents domainUpDownThree As System.Windows.Forms.DomainUpDown
     Friend WithEvents groupBoxSeven As System.Windows.Forms.GroupBox
     Friend WithEvents layoutPanelEleven As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents trackBarMain As System.Windows.Forms.TrackBar
+    Friend WithEvents trackBarLevel As System.Windows.Forms.TrackBar
     Friend WithEvents trackBarSecond As System.Windows.Forms.TrackBar
     Friend WithEvents labelFour As System.Windows.Forms.Label
     Friend WithEvents labelFive As System.Windows.Forms.Label
-    Friend WithEvents labelSix As System.Windows.Forms.Label
+    Friend WithEvents labelLevel As System.Windows.Forms.Label
     Friend WithEvents labelSeven As System.Windows.Forms.Label
     Friend WithEvents buttonEleventh As System.Windows.Forms.Button
     Friend WithEvents labelEight As System.Windows.Forms.Label
-    Friend WithEvents tabPageSeven As System.Windows.Forms.TabPage
+    Friend WithEvents tabPageItems As System.Windows.Forms.TabPage
     Friend WithEvents layoutPanelTwelve As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents labelNine As System.Windows.Forms.Label
     Friend WithEvents buttonTwelfth As System.Windows.Forms.Button
-    Friend WithEvents tabPageEight As System.Windows.Forms.TabPage
+    Friend WithEvents tabPageFolder As System.Windows.Forms.TabPage
     Friend WithEvents layoutPanelThirteen As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents groupBoxEight As System.Windows.Forms.GroupBox
     Friend WithEvents labelTen As System.Windows.Forms.Label
     Friend WithEvents groupBoxNine As System.Windows.Forms.GroupBox
     Friend WithEvents layoutPanelFourteen As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents textBoxOne As System.Windows.Forms.TextBox
+    Friend WithEvents textBoxFolder As System.Windows.Forms.TextBox
     Friend WithEvents buttonBrowseFolder As System.Windows.Forms.Button
     Friend WithEvents comboBoxMain As System.Windows.Forms.ComboBox
     Friend WithEvents buttonThirteenth As System.Windows.Forms.Button
@@ -119,7 +119,7 @@ Partial Public NotInheritable Class MainForm
             ' Finish and the tab switch run only if Import returns normally. An exception from
             ' Import skips both.
             ProgressReporter.Finish()
-            SelectTab(tabPageSeven)
+            SelectTab(tabPageItems)
         End If
     End Sub
 
@@ -141,12 +141,12 @@ Partial Public NotInheritable Class MainForm
         AppOptions.ThirdValue = CInt(domainUpDownThree.Text)
     End Sub
 
-    Private Sub trackBarMain_ValueChanged(sender As Object, e As EventArgs) Handles trackBarMain.ValueChanged
+    Private Sub trackBarLevel_ValueChanged(sender As Object, e As EventArgs) Handles trackBarLevel.ValueChanged
         ' The label shows the raw slider value followed by a resource suffix, e.g. Value 7 gives
         ' "7" and then that suffix. The label is set before SetLevel, so it already shows the new
         ' value even if SetLevel throws.
-        labelSix.Text = trackBarMain.Value.ToString() & ResourceText.GetString(581678999)
-        LevelControl.SetLevel(trackBarMain.Value)
+        labelLevel.Text = trackBarLevel.Value.ToString() & ResourceText.GetString(581678999)
+        LevelControl.SetLevel(trackBarLevel.Value)
     End Sub
 
     Private Sub buttonBrowseFolder_Click(sender As Object, e As EventArgs) Handles buttonBrowseFolder.Click
@@ -154,9 +154,9 @@ Partial Public NotInheritable Class MainForm
         Dim folderDialog As New System.Windows.Forms.FolderBrowserDialog()
         ' The dialog opens at the folder already typed in the box. Cancel leaves the box text as
         ' it was.
-        folderDialog.SelectedPath = textBoxOne.Text
+        folderDialog.SelectedPath = textBoxFolder.Text
         If folderDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            textBoxOne.Text = folderDialog.SelectedPath
+            textBoxFolder.Text = folderDialog.SelectedPath
         End If
         folderDialog.Dispose()
     End Sub

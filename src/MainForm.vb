@@ -23,20 +23,20 @@ Partial Public NotInheritable Class MainForm
         Me.statusStrip = New System.Windows.Forms.StatusStrip()
         Me.statusLabelMain = New System.Windows.Forms.ToolStripStatusLabel()
         Me.tabControlMain = New System.Windows.Forms.TabControl()
-        Me.tabPageOne = New System.Windows.Forms.TabPage()
+        Me.tabPageLog = New System.Windows.Forms.TabPage()
         Me.buttonOpenFile = New System.Windows.Forms.Button()
         Me.progressBarMain = New System.Windows.Forms.ProgressBar()
         Me.richTextBoxLog = New System.Windows.Forms.RichTextBox()
-        Me.tabPageSix = New System.Windows.Forms.TabPage()
+        Me.tabPageOptions = New System.Windows.Forms.TabPage()
         Me.checkBoxTwo = New System.Windows.Forms.CheckBox()
         Me.domainUpDownOne = New System.Windows.Forms.DomainUpDown()
         Me.domainUpDownThree = New System.Windows.Forms.DomainUpDown()
-        Me.trackBarMain = New System.Windows.Forms.TrackBar()
-        Me.labelSix = New System.Windows.Forms.Label()
-        Me.tabPageSeven = New System.Windows.Forms.TabPage()
+        Me.trackBarLevel = New System.Windows.Forms.TrackBar()
+        Me.labelLevel = New System.Windows.Forms.Label()
+        Me.tabPageItems = New System.Windows.Forms.TabPage()
         Me.listViewItems = New System.Windows.Forms.ListView()
-        Me.tabPageEight = New System.Windows.Forms.TabPage()
-        Me.textBoxOne = New System.Windows.Forms.TextBox()
+        Me.tabPageFolder = New System.Windows.Forms.TabPage()
+        Me.textBoxFolder = New System.Windows.Forms.TextBox()
         Me.buttonBrowseFolder = New System.Windows.Forms.Button()
         Me.openFileDialog = New System.Windows.Forms.OpenFileDialog()
         Me.SuspendLayout()
@@ -48,30 +48,30 @@ Partial Public NotInheritable Class MainForm
         'tabControlMain
         '
         Me.tabControlMain.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.tabControlMain.Controls.Add(Me.tabPageOne)
-        Me.tabControlMain.Controls.Add(Me.tabPageSix)
-        Me.tabControlMain.Controls.Add(Me.tabPageSeven)
-        Me.tabControlMain.Controls.Add(Me.tabPageEight)
+        Me.tabControlMain.Controls.Add(Me.tabPageLog)
+        Me.tabControlMain.Controls.Add(Me.tabPageOptions)
+        Me.tabControlMain.Controls.Add(Me.tabPageItems)
+        Me.tabControlMain.Controls.Add(Me.tabPageFolder)
         '
-        'tabPageOne
+        'tabPageLog
         '
-        Me.tabPageOne.Text = "Log"
-        Me.tabPageOne.Controls.Add(Me.richTextBoxLog)
-        Me.tabPageOne.Controls.Add(Me.progressBarMain)
-        Me.tabPageOne.Controls.Add(Me.buttonOpenFile)
+        Me.tabPageLog.Text = "Log"
+        Me.tabPageLog.Controls.Add(Me.richTextBoxLog)
+        Me.tabPageLog.Controls.Add(Me.progressBarMain)
+        Me.tabPageLog.Controls.Add(Me.buttonOpenFile)
         Me.buttonOpenFile.Dock = System.Windows.Forms.DockStyle.Top
         Me.buttonOpenFile.Text = "Open file..."
         Me.progressBarMain.Dock = System.Windows.Forms.DockStyle.Top
         Me.richTextBoxLog.Dock = System.Windows.Forms.DockStyle.Fill
         '
-        'tabPageSix
+        'tabPageOptions
         '
-        Me.tabPageSix.Text = "Options"
-        Me.tabPageSix.Controls.Add(Me.labelSix)
-        Me.tabPageSix.Controls.Add(Me.trackBarMain)
-        Me.tabPageSix.Controls.Add(Me.domainUpDownThree)
-        Me.tabPageSix.Controls.Add(Me.domainUpDownOne)
-        Me.tabPageSix.Controls.Add(Me.checkBoxTwo)
+        Me.tabPageOptions.Text = "Options"
+        Me.tabPageOptions.Controls.Add(Me.labelLevel)
+        Me.tabPageOptions.Controls.Add(Me.trackBarLevel)
+        Me.tabPageOptions.Controls.Add(Me.domainUpDownThree)
+        Me.tabPageOptions.Controls.Add(Me.domainUpDownOne)
+        Me.tabPageOptions.Controls.Add(Me.checkBoxTwo)
         Me.checkBoxTwo.Dock = System.Windows.Forms.DockStyle.Top
         Me.checkBoxTwo.Text = "Option"
         Me.domainUpDownOne.Dock = System.Windows.Forms.DockStyle.Top
@@ -82,23 +82,23 @@ Partial Public NotInheritable Class MainForm
         Me.domainUpDownThree.ReadOnly = True
         Me.domainUpDownThree.Items.AddRange(New Object() {"2", "1", "0", "-1", "-2"})
         Me.domainUpDownThree.SelectedIndex = 2
-        Me.trackBarMain.Dock = System.Windows.Forms.DockStyle.Top
-        Me.labelSix.Dock = System.Windows.Forms.DockStyle.Top
-        Me.labelSix.Text = "Level"
+        Me.trackBarLevel.Dock = System.Windows.Forms.DockStyle.Top
+        Me.labelLevel.Dock = System.Windows.Forms.DockStyle.Top
+        Me.labelLevel.Text = "Level"
         '
-        'tabPageSeven
+        'tabPageItems
         '
-        Me.tabPageSeven.Text = "Items"
-        Me.tabPageSeven.Controls.Add(Me.listViewItems)
+        Me.tabPageItems.Text = "Items"
+        Me.tabPageItems.Controls.Add(Me.listViewItems)
         Me.listViewItems.Dock = System.Windows.Forms.DockStyle.Fill
         Me.listViewItems.View = System.Windows.Forms.View.List
         '
-        'tabPageEight
+        'tabPageFolder
         '
-        Me.tabPageEight.Text = "Folder"
-        Me.tabPageEight.Controls.Add(Me.buttonBrowseFolder)
-        Me.tabPageEight.Controls.Add(Me.textBoxOne)
-        Me.textBoxOne.Dock = System.Windows.Forms.DockStyle.Top
+        Me.tabPageFolder.Text = "Folder"
+        Me.tabPageFolder.Controls.Add(Me.buttonBrowseFolder)
+        Me.tabPageFolder.Controls.Add(Me.textBoxFolder)
+        Me.textBoxFolder.Dock = System.Windows.Forms.DockStyle.Top
         Me.buttonBrowseFolder.Dock = System.Windows.Forms.DockStyle.Top
         Me.buttonBrowseFolder.Text = "Browse..."
         '

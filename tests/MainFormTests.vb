@@ -8,7 +8,7 @@ Public Class MainFormTests
         Using form As New MainForm()
             form.Show()
             Assert.True(form.Visible)
-            Assert.Equal(New TabPage() {form.tabPageOne, form.tabPageSix, form.tabPageSeven, form.tabPageEight},
+            Assert.Equal(New TabPage() {form.tabPageLog, form.tabPageOptions, form.tabPageItems, form.tabPageFolder},
                          form.tabControlMain.TabPages.Cast(Of TabPage)())
         End Using
     End Sub
@@ -45,8 +45,8 @@ Public Class MainFormTests
     <Fact>
     Public Sub SliderSetsLabelAndLevel()
         Using form As New MainForm()
-            form.trackBarMain.Value = 7
-            Assert.Equal("7[581678999]", form.labelSix.Text)
+            form.trackBarLevel.Value = 7
+            Assert.Equal("7[581678999]", form.labelLevel.Text)
             Assert.Equal(7, LevelControl.Level)
         End Using
     End Sub
