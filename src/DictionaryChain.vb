@@ -1,16 +1,16 @@
-Partial Friend NotInheritable Class DictionaryChain(Of T0, T1)
-    Implements IEnumerable(Of KeyValuePair(Of T0, T1))
+Partial Friend NotInheritable Class DictionaryChain(Of TKey, TValue)
+    Implements IEnumerable(Of KeyValuePair(Of TKey, TValue))
 
     Friend NotInheritable Class DictionaryChainEnumerator
-        Implements IEnumerator(Of KeyValuePair(Of T0, T1))
+        Implements IEnumerator(Of KeyValuePair(Of TKey, TValue))
 
-        Public Sub New(ByVal dictionaryList As List(Of Dictionary(Of T0, T1)))
+        Public Sub New(ByVal dictionaryList As List(Of Dictionary(Of TKey, TValue)))
             dictionaries = dictionaryList
 
             Reset()
         End Sub
 
-        Private dictionaries As List(Of Dictionary(Of T0, T1))
+        Private dictionaries As List(Of Dictionary(Of TKey, TValue))
         Private dictionaryIndex As Integer = 0
 
         ''' <summary>
@@ -22,27 +22,25 @@ Partial Friend NotInheritable Class DictionaryChain(Of T0, T1)
         Private isDisposed As Boolean
 
 
-#Region " IEnumerator(Of KeyValuePair(Of T0, T1)) Members "
+#Region " IEnumerator(Of KeyValuePair(Of TKey, TValue)) Members "
 
-        Friend ReadOnly Property Current() As System.Collections.Generic.KeyValuePair(Of T0, T1) Implements System.Collections.Generic.IEnumerator(Of System.Collections.Generic.KeyValuePair(Of T0, T1)).Current
+        Friend ReadOnly Property Current() As System.Collections.Generic.KeyValuePair(Of TKey, TValue) Implements System.Collections.Generic.IEnumerator(Of System.Collections.Generic.KeyValuePair(Of TKey, TValue)).Current
             Get
                 ' Index -1 means MoveNext has not been called since the constructor or Reset.
                 If dictionaryIndex < 0 Then
-                    Throw New InvalidOperationException(ResourceStrings.vp(254349512))
+                    Throw New InvalidOperationException(ResourceStrings.GetString(254349512))
                 End If
 
                 ' Nothing here means the last dictionary has been exhausted.
                 If innerEnumerator Is Nothing Then
-                    Throw New InvalidOperationException(ResourceStrings.vp(254349502))
+                    Throw New InvalidOperationException(ResourceStrings.GetString(254349502))
                 End If
 
                 Dim o As Object = innerEnumerator.Current
 
                 If o Is Nothing Then Return Nothing
 
-                Dim p As KeyValuePair(Of T0, T1) = CType(o, KeyValuePair(Of T0, T1))
-
-                Return p
+                Return CType(o, KeyValuePair(Of TKey, TValue))
 
             End Get
         End Property

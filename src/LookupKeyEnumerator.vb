@@ -2,8 +2,8 @@
 Friend NotInheritable Class LookupKeyEnumerator
     Implements IEnumerator(Of LookupKey)
 
-    Public Sub New(ByVal e As Dictionary(Of LookupKey, Integer))
-        source = e
+    Public Sub New(ByVal dictionary As Dictionary(Of LookupKey, Integer))
+        source = dictionary
         Reset()
     End Sub
     Private source As Dictionary(Of LookupKey, Integer)
