@@ -20,9 +20,9 @@ Partial Friend NotInheritable Class DictionaryChain(Of TKey, TValue)
 		Friend ReadOnly Property Current() As KeyValuePair(Of TKey, TValue) Implements IEnumerator(Of KeyValuePair(Of TKey, TValue)).Current
 			Get
 				' An index of -1 means MoveNext has not run since Reset.
-				If _index < 0 Then Throw New InvalidOperationException(ErrorMessages.doa(-1216355764))
+				If _index < 0 Then Throw New InvalidOperationException(ErrorMessages.GetString(-1216355764))
 				' _inner is cleared when enumeration ends, so reading Current past the end throws.
-				If _inner Is Nothing Then Throw New InvalidOperationException(ErrorMessages.doa(-1216355754))
+				If _inner Is Nothing Then Throw New InvalidOperationException(ErrorMessages.GetString(-1216355754))
 				Dim item As Object = _inner.Current
 				If item Is Nothing Then Return Nothing Else Return DirectCast(item, KeyValuePair(Of TKey, TValue))
 			End Get
@@ -56,13 +56,13 @@ Partial Friend NotInheritable Class DictionaryChain(Of TKey, TValue)
 		End Sub
 
 		Private _disposed As Boolean
-		Protected Sub Dispose3(ByVal disposing As Boolean)
+		Protected Sub Dispose(ByVal disposing As Boolean)
 			If Not _disposed Then
 			End If
 			_disposed = True
 		End Sub
 		Public Sub Dispose() Implements IDisposable.Dispose
-			Dispose3(True)
+			Dispose(True)
 			GC.SuppressFinalize(Me)
 		End Sub
 	End Class
@@ -107,13 +107,13 @@ Friend NotInheritable Class KeyEnumerator
 		_dictionary.Keys.CopyTo(_keys, 0)
 	End Sub
 	Private _disposed As Boolean = False
-	Protected Sub Dispose2(ByVal disposing As Boolean)
+	Protected Sub Dispose(ByVal disposing As Boolean)
 		If Not _disposed Then
 		End If
 		_disposed = True
 	End Sub
 	Public Sub Dispose() Implements IDisposable.Dispose
-		Dispose2(True)
+		Dispose(True)
 		GC.SuppressFinalize(Me)
 	End Sub
 End Class
