@@ -57,8 +57,6 @@ Partial Friend NotInheritable Class DictionaryChain(Of TKey, TValue)
 
 		Private _disposed As Boolean
 		Protected Sub Dispose(ByVal disposing As Boolean)
-			If Not _disposed Then
-			End If
 			_disposed = True
 		End Sub
 		Public Sub Dispose() Implements IDisposable.Dispose
@@ -108,8 +106,6 @@ Friend NotInheritable Class KeyEnumerator
 	End Sub
 	Private _disposed As Boolean = False
 	Protected Sub Dispose(ByVal disposing As Boolean)
-		If Not _disposed Then
-		End If
 		_disposed = True
 	End Sub
 	Public Sub Dispose() Implements IDisposable.Dispose
